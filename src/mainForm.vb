@@ -192,7 +192,7 @@ Public Class mainForm
                 ' The sound plays only if at least one changed check is Offline. Playback errors
                 ' are ignored so the balloon still shows.
                 Try
-                    My.Computer.Audio.Play("datafiles\beep.wav", AudioPlayMode.Background)
+                    My.Computer.Audio.Play(IO.Path.Combine("datafiles", "beep.wav"), AudioPlayMode.Background)
                 Catch ex As Exception
 
                 End Try
