@@ -85,8 +85,8 @@ Public Class checksTests
             start(signedIn:=True)
             waitForList()
             Assert.Empty(onUi(Function() balloons()))
-            ' Changes are counted in whole seconds: a second and more between this refresh and the
-            ' next keeps blog's change out of the balloon after it.
+            ' The stand-in dates a change to its previous probe, in whole seconds: a second and more
+            ' between the refreshes keeps blog's change out of the balloon of the refresh after next.
             Threading.Thread.Sleep(1500)
 
             shop.Dispose()
