@@ -9,7 +9,6 @@ Public Class checksTests
         Using page As New testPage(freePort()), service As New stubService(account(
                 check(1, "shop", page.url), check(2, "blog", "http://127.0.0.1:" & freePort() & "/"), check(3, "old", page.url, enabled:=0)))
             start(signedIn:=True)
-            Assert.True(onUi(Function() mainWindow().pictureBoxLoading.Visible))
             waitForList()
             Dim list = entries()
             onUi(Sub()

@@ -20,9 +20,13 @@ Friend Module program
         If invoker Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             Dim uiThread As New Thread(Sub()
-                                           invoker = New Control
-                                           invoker.CreateControl()
-                                           ready.Set()
+                                           ' Without a display this throws; the test then fails at once instead of waiting.
+                                           Try
+                                               invoker = New Control
+                                               invoker.CreateControl()
+                                           Finally
+                                               ready.Set()
+                                           End Try
                                            Application.Run()
                                        End Sub)
             uiThread.IsBackground = True
