@@ -133,9 +133,9 @@ Friend Class stubService
     Implements IDisposable
 
     Private process As Process
+    Private file As String = IO.Path.GetTempFileName()
 
     Sub New(ByVal data As String)
-        Dim file = IO.Path.GetTempFileName()
         IO.File.WriteAllText(file, data)
         Dim port = freePort()
         Dim info As New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "serviceStub.exe"), port, file))
@@ -149,6 +149,7 @@ Friend Class stubService
     Sub Dispose() Implements IDisposable.Dispose
         process.Kill()
         process.WaitForExit()
+        IO.File.Delete(file)
     End Sub
 End Class
 
