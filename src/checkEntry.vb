@@ -68,7 +68,7 @@ Public Class checkEntry
        e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles labelCheckName.LinkClicked
         ' Before the setters run, both ids are 0 and the token is Nothing, which joins as an empty
         ' segment.
-        Process.Start("http://uptime-service.example/a/users/autologin/" & autoLoginId & "/" & autoLoginToken & "/uptime/latest/" & checkId)
+        Process.Start("https://uptime-service.example/a/users/autologin/" & autoLoginId & "/" & autoLoginToken & "/uptime/latest/" & checkId)
     End Sub
 
     Private Sub labelResponseTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles labelResponseTime.Click

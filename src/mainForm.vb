@@ -3,10 +3,12 @@ Public Class mainForm
 
     Private Sub mainForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Closing only hides the window so the app keeps running in the tray; the tray Exit item
-        ' is what ends the process.
-        e.Cancel = True
-        Me.Visible = False
+        ' Closing by the user only hides the window so the app keeps running in the tray; the tray
+        ' Exit item is what ends the process. A shutdown, logoff or task manager close goes through.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Visible = False
+        End If
 
     End Sub
 
@@ -101,7 +103,7 @@ Public Class mainForm
             e.Result = apiObj.getAllChecks()
 
         Catch ex As Exception
-            e.Result = False
+            e.Result = ex.Message
         End Try
 
     End Sub
@@ -117,9 +119,13 @@ Public Class mainForm
         ' entries.
         FlowLayoutPanel1.Controls.Clear()
 
-        ' DoWork stores False on any API error. Anything other than a node list is treated as no
-        ' data, and the list stays empty.
+        ' A refresh that was still running when the user signed out shows nothing.
+        If Not My.Settings.loginSuccess Then Exit Sub
+
+        ' DoWork stores the error message on any API error. Anything other than a node list is
+        ' treated as no data: the list stays empty and a balloon tells the user.
         If Not e.Result.GetType().ToString() = "System.Xml.XPathNodeList" Then
+            NotifyIcon1.ShowBalloonTip(4000, "jalvoVia refresh failed", e.Result.ToString(), ToolTipIcon.Warning)
             Exit Sub
         End If
 
@@ -252,6 +258,8 @@ Public Class mainForm
     End Sub
 
     Private Sub ExitToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ExitToolStripMenuItem1.Click
+        ' The tray icon is released here; left to its finalizer at exit, it can hang the process.
+        NotifyIcon1.Dispose()
         End
     End Sub
 
@@ -269,15 +277,15 @@ Public Class mainForm
     End Sub
 
     Private Sub EditJalvoviaSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EditJalvoviaSettingsToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/settings/index")
+        System.Diagnostics.Process.Start("https://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/settings/index")
     End Sub
 
     Private Sub AddToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AddToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/uptime/add")
+        System.Diagnostics.Process.Start("https://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/uptime/add")
     End Sub
 
     Private Sub EditOnSiteToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles EditOnSiteToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("http://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/checks/index")
+        System.Diagnostics.Process.Start("https://jalvovia.com/a/users/autologin/" + My.Settings.autoLoginId + "/" + My.Settings.autoLoginToken + "/checks/index")
     End Sub
 
     Private Sub pictureBoxLoading_Click(sender As System.Object, e As System.EventArgs) Handles pictureBoxLoading.Click

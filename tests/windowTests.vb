@@ -13,6 +13,9 @@ Public Class windowTests
                  window.Close()
                  raise(window.NotifyIcon1, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
                  Assert.True(window.Visible)
+                 Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+                 raise(window, "OnFormClosing", shutdown)
+                 Assert.False(shutdown.Cancel)
              End Sub)
     End Sub
 

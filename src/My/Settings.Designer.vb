@@ -92,7 +92,7 @@ Namespace My
 
         ' The service's base address; welritix.exe.config can point it elsewhere.
         <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://jalvovia.com/api/")> _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://jalvovia.com/api/")> _
         Public ReadOnly Property apiUrl() As String
             Get
                 Return CType(Me("apiUrl"), String)
