@@ -108,7 +108,7 @@ Public Class mainForm
 
     End Sub
 
-    Private lastRefresTime As DateTime
+    Private lastRefreshTime As DateTime
 
     Private Sub BackgroundWorkerRefresh_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerRefresh.RunWorkerCompleted
 
@@ -165,16 +165,16 @@ Public Class mainForm
 
             ' Ticks is 0 until the first successful refresh, so the first list after start or
             ' sign-in raises no notification.
-            If Not lastRefresTime.Ticks = 0 Then
+            If Not lastRefreshTime.Ticks = 0 Then
 
-                Dim secondsfiff As System.TimeSpan
+                Dim secondsDiff As System.TimeSpan
 
-                secondsfiff = DateTime.Now() - lastRefresTime
+                secondsDiff = DateTime.Now() - lastRefreshTime
 
                 ' A check is reported when its status changed within the time since the previous
                 ' successful refresh. For example, if the last refresh was 57 s ago,
                 ' status_change_since = 40 is reported and 120 is not.
-                If apiObj.getNode("status_change_since", checkNode) <= Math.Round(secondsfiff.TotalSeconds) Then
+                If apiObj.getNode("status_change_since", checkNode) <= Math.Round(secondsDiff.TotalSeconds) Then
 
                     If apiObj.getNode("current_status", checkNode) = "Offline" Then
                         isCritical = True
@@ -211,7 +211,7 @@ Public Class mainForm
 
         ' This line is reached only on a successful fetch, because a failed one exits at the type
         ' test. The next window then still covers the changes missed during the failure.
-        lastRefresTime = DateTime.now()
+        lastRefreshTime = DateTime.Now()
 
     End Sub
 
