@@ -135,8 +135,6 @@ Public Class mainForm
 
             Dim checkEntry As New checkEntry
 
-            Dim str As String
-
             ' Only the exact text "Offline" counts as down; any other status is shown as up.
             If checkNode.SelectSingleNode("current_status").InnerText <> "Offline" Then
                 checkEntry.setCheckStatus(True)
@@ -150,10 +148,9 @@ Public Class mainForm
             checkEntry.setAutoLoginToken(My.Settings.autoLoginToken)
             checkEntry.setCheckId(apiObj.getNode("id", checkNode))
 
-            str = apiObj.getNode("enabled", checkNode)
             ' "enabled" must be numeric for CInt. The value 1 means enabled, and any other number
             ' means disabled.
-            If CInt(str) = 1 Then
+            If CInt(apiObj.getNode("enabled", checkNode)) = 1 Then
                 checkEntry.setCheckEnabled(True)
             Else
                 checkEntry.setCheckEnabled(False)
