@@ -26,12 +26,12 @@ Partial Class mainForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(mainForm))
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UserToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SignInToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SignOutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.EditJalvoviaSettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionsToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ChecksToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AddToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditOnSiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
@@ -64,19 +64,19 @@ Partial Class mainForm
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptionsToolStripMenuItem, Me.OptionsToolStripMenuItem1, Me.CheckForUpdatesToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UserToolStripMenuItem, Me.ChecksToolStripMenuItem, Me.CheckForUpdatesToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(282, 24)
         Me.MenuStrip1.TabIndex = 1
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'OptionsToolStripMenuItem
+        'UserToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SignInToolStripMenuItem, Me.SignOutToolStripMenuItem, Me.ToolStripSeparator1, Me.EditJalvoviaSettingsToolStripMenuItem})
-        Me.OptionsToolStripMenuItem.Name = "OptionsToolStripMenuItem"
-        Me.OptionsToolStripMenuItem.Size = New System.Drawing.Size(42, 20)
-        Me.OptionsToolStripMenuItem.Text = "User"
+        Me.UserToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SignInToolStripMenuItem, Me.SignOutToolStripMenuItem, Me.ToolStripSeparator1, Me.EditJalvoviaSettingsToolStripMenuItem})
+        Me.UserToolStripMenuItem.Name = "UserToolStripMenuItem"
+        Me.UserToolStripMenuItem.Size = New System.Drawing.Size(42, 20)
+        Me.UserToolStripMenuItem.Text = "User"
         '
         'SignInToolStripMenuItem
         '
@@ -103,13 +103,13 @@ Partial Class mainForm
         Me.EditJalvoviaSettingsToolStripMenuItem.Text = "edit jalvovia settings"
         Me.EditJalvoviaSettingsToolStripMenuItem.Visible = false
         '
-        'OptionsToolStripMenuItem1
+        'ChecksToolStripMenuItem
         '
-        Me.OptionsToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem, Me.EditOnSiteToolStripMenuItem, Me.ToolStripSeparator2, Me.RefreshNowToolStripMenuItem})
-        Me.OptionsToolStripMenuItem1.Name = "OptionsToolStripMenuItem1"
-        Me.OptionsToolStripMenuItem1.Size = New System.Drawing.Size(57, 20)
-        Me.OptionsToolStripMenuItem1.Text = "Checks"
-        Me.OptionsToolStripMenuItem1.Visible = false
+        Me.ChecksToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddToolStripMenuItem, Me.EditOnSiteToolStripMenuItem, Me.ToolStripSeparator2, Me.RefreshNowToolStripMenuItem})
+        Me.ChecksToolStripMenuItem.Name = "ChecksToolStripMenuItem"
+        Me.ChecksToolStripMenuItem.Size = New System.Drawing.Size(57, 20)
+        Me.ChecksToolStripMenuItem.Text = "Checks"
+        Me.ChecksToolStripMenuItem.Visible = false
         '
         'AddToolStripMenuItem
         '
@@ -207,7 +207,7 @@ Partial Class mainForm
 End Sub
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SignInToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SignOutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents timerRefresh As System.Windows.Forms.Timer
@@ -215,7 +215,7 @@ End Sub
     Friend WithEvents EditJalvoviaSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackgroundWorkerRefresh As System.ComponentModel.BackgroundWorker
     Friend WithEvents pictureBoxLoading As System.Windows.Forms.PictureBox
-    Friend WithEvents OptionsToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChecksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RefreshNowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator

@@ -49,7 +49,7 @@ Public Class mainForm
         SignOutToolStripMenuItem.Visible = True
         SignInToolStripMenuItem.Visible = False
         EditJalvoviaSettingsToolStripMenuItem.Visible = True
-        OptionsToolStripMenuItem1.Visible = True
+        ChecksToolStripMenuItem.Visible = True
         ' The timer is enabled and a refresh runs at once, so the list does not wait for the first
         ' 57 s tick.
         timerRefresh.Enabled = True
@@ -63,7 +63,7 @@ Public Class mainForm
         ' are cleared.
         timerRefresh.Enabled = False
         EditJalvoviaSettingsToolStripMenuItem.Visible = False
-        OptionsToolStripMenuItem1.Visible = False
+        ChecksToolStripMenuItem.Visible = False
         My.Settings.username = ""
         My.Settings.password = ""
         My.Settings.loginSuccess = False

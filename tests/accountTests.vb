@@ -13,7 +13,7 @@ Public Class accountTests
                  Assert.Equal(window.Text, window.NotifyIcon1.Text)
                  Assert.Same(window.ContextMenuStripTray, window.NotifyIcon1.ContextMenuStrip)
                  Assert.True(signInWindow().Visible)
-                 Assert.False(window.OptionsToolStripMenuItem1.Available)
+                 Assert.False(window.ChecksToolStripMenuItem.Available)
              End Sub)
     End Sub
 
@@ -36,7 +36,7 @@ Public Class accountTests
                      Assert.True(mainWindow().SignOutToolStripMenuItem.Available)
                      Assert.False(mainWindow().SignInToolStripMenuItem.Available)
                      Assert.True(mainWindow().EditJalvoviaSettingsToolStripMenuItem.Available)
-                     Assert.True(mainWindow().OptionsToolStripMenuItem1.Available)
+                     Assert.True(mainWindow().ChecksToolStripMenuItem.Available)
                  End Sub)
             Assert.Single(entries())
         End Using
@@ -56,7 +56,7 @@ Public Class accountTests
                      Assert.False(settings.loginSuccess)
                      Assert.Equal("", settings.username)
                      Assert.True(signInWindow().Visible)
-                     Assert.False(mainWindow().OptionsToolStripMenuItem1.Available)
+                     Assert.False(mainWindow().ChecksToolStripMenuItem.Available)
                  End Sub)
         End Using
     End Sub
@@ -89,7 +89,7 @@ Public Class accountTests
                      Assert.Equal({"", ""}, {signInWindow().textEmail.Text, signInWindow().textPassword.Text})
                      Assert.True(mainWindow().SignInToolStripMenuItem.Available)
                      Assert.False(mainWindow().SignOutToolStripMenuItem.Available)
-                     Assert.False(mainWindow().OptionsToolStripMenuItem1.Available)
+                     Assert.False(mainWindow().ChecksToolStripMenuItem.Available)
                  End Sub)
             Assert.Empty(entries())
         End Using
