@@ -1,4 +1,3 @@
-' J1 start, J2 sign in, J3 start signed in, J7 sign out (../shared/JOBS.md).
 Public Class accountTests
 
     <Fact> Public Sub startPlacesTheWindowAndOpensTheSignInForm()

@@ -1,4 +1,3 @@
-' J4 list of checks, J5 refresh, J6 status-change notice (../shared/JOBS.md).
 Public Class checksTests
 
     Private Function shows(ByVal entry As welritix.checkEntry, ByVal image As Drawing.Bitmap) As Boolean

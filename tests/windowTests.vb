@@ -1,4 +1,3 @@
-' J10 tray, J11 fixed width (../shared/JOBS.md).
 Public Class windowTests
 
     <Fact> Public Sub closingHidesToTheTrayAndTheTrayShowsItAgain()
